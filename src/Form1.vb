@@ -8,9 +8,9 @@ Imports System.Net
 Public Class Form1
 
     ''' <summary>
-    ''' This runs when the form is constructed, before Form1_Load checks that the file exists.
+    ''' Form1_Load opens this once it has found the file.
     ''' </summary>
-    Private MACLabel = DYMO.Label.Framework.Label.Open(Application.StartupPath & "/Includes/MAC.label")
+    Private MACLabel
     Private first_data_received = False
     Private firmware_download_url As String = ""
 
@@ -286,6 +286,7 @@ Public Class Form1
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "/Includes/MAC.label") = True Then
             ' This flag only decides whether the A hotkey may enable the print checkbox.
             label_printer_enabled = True
+            MACLabel = DYMO.Label.Framework.Label.Open(Application.StartupPath & "/Includes/MAC.label")
         End If
 
         Me.KeyPreview = True

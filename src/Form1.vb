@@ -61,7 +61,7 @@ Public Class Form1
             ' Only the file name is listed, because the flash command rebuilds the full path from
             ' ComboBox1.
             If foundFile.Contains(".bin") Then
-                FirmwareSelectionBox.Items.Add(foundFile.Substring(foundFile.LastIndexOf("\") + 1))
+                FirmwareSelectionBox.Items.Add(Path.GetFileName(foundFile))
             End If
         Next
 
@@ -384,6 +384,7 @@ Public Class Form1
 
         Dim com_port_number As String = COMPortSelectionBox.SelectedItem.ToString()
 
+        flashing_complete = False
         ' Ticks run on this UI thread, so none can fire before Start below returns and the process
         ' exists.
         Timer3.Enabled = True
@@ -471,8 +472,8 @@ Public Class Form1
         If Process.GetProcessesByName("esptool").Count > 0 Then
 
             ' These checks run on the whole log in this order, so a connect failure wins over the
-            ' reset text. flashing_complete keeps its last value and becomes the outcome once no
-            ' process named esptool is left on the machine.
+            ' reset text. flashing_complete, cleared when the flash starts, becomes the outcome once
+            ' no process named esptool is left on the machine.
             If ProgrammingLogTextbox.Text.Contains("Failed to connect to ESP32") Then
                 FlashStatusLabel.Text = "Failed to Connect!"
                 ProgressBar1.Value = 0

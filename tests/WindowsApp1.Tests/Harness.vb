@@ -13,7 +13,7 @@ Module Harness
         Dim app As New WindowsApp1.My.MyApplication()
         Run(app, "OnCreateMainForm")
         Dim form As Form1 = GetType(WindowsApp1.My.MyApplication).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(app)
-        AddHandler form.FormClosed, Sub() closer.Dispose()
+        AddHandler form.Disposed, Sub() closer.Dispose()
         form.Show()
         Return form
     End Function

@@ -97,7 +97,7 @@ Public Class SerialTests
     End Sub
 
     <Fact>
-    Sub ResetAndStartHotkey_SendsClear_ThenLogsAgain()
+    Sub ResetAndStartHotkey_SendsClear_ThenStartsLoggingAgain()
         Using adaptor As New Adaptor(BootLog), form = StartProgram()
             Assert.True(StartLogging(form))
             Press(form, "n"c)

@@ -1,7 +1,6 @@
 ' Stand-in for DYMO's label SDK and the label printer; it is not DYMO's code. Only what Form1
 ' calls is here: Label.Open loads a label file, SetObjectText sets the text of the label object
 ' with that name, and Print writes to standard output what the printer would print.
-Imports System.Xml
 
 Namespace DYMO.Label.Framework
 

@@ -80,6 +80,34 @@ Public Class SerialTests
     End Sub
 
     <Fact>
+    Sub PrintMac_WithTheDymoPrinter_PrintsEachMacOnceUntilReset()
+        Dim label = "Printing label on DYMO LabelManager PnP:" & Environment.NewLine & "  MAC: 24:0a:c4:12:34:56" & Environment.NewLine
+        Dim printed As New StringWriter(), output = Console.Out
+        Environment.SetEnvironmentVariable("PRINTERS", "DYMO LabelManager PnP")
+        Console.SetOut(printed)
+        Try
+            Using adaptor As New Adaptor(BootLog), form = StartProgram()
+                Press(form, "a"c)
+                form.PrintMACCheckBox.Checked = True
+                Assert.True(StartLogging(form))
+                Assert.Equal(label, printed.ToString())
+                ' The adaptor stand-in boots again on a port that stayed closed for 0.1 s or more.
+                form.StopLoggingButton.PerformClick()
+                Threading.Thread.Sleep(500)
+                Assert.True(StartLogging(form))
+                Assert.Equal(label, printed.ToString())
+                form.ResetButton.PerformClick()
+                Threading.Thread.Sleep(500)
+                Assert.True(StartLogging(form))
+                Assert.Equal(label & label, printed.ToString())
+            End Using
+        Finally
+            Console.SetOut(output)
+            Environment.SetEnvironmentVariable("PRINTERS", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
     Sub Reset_SendsClear_ClearsEverything_AndKeepsThePort()
         Using adaptor As New Adaptor(BootLog), form = StartProgram()
             Assert.True(StartLogging(form))

@@ -23,6 +23,8 @@ Module SerialEvents
                 Next
             Catch ex As InvalidOperationException
                 ' A form opened or closed, or a port closed, while it was read: look again next time.
+            Catch ex As System.IO.IOException
+                ' The port's device is gone (the adaptor unplugged): nothing is waiting on it.
             End Try
             Thread.Sleep(20)
         End While

@@ -177,11 +177,10 @@ Public Class Form1
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles StartLoggingButton.Click
 
-        SerialPort1.PortName = COMPortSelectionBox.SelectedItem
-        SerialPort1.BaudRate = LogBaudRateTextbox.Text
-
         Try
 
+            SerialPort1.PortName = COMPortSelectionBox.SelectedItem
+            SerialPort1.BaudRate = LogBaudRateTextbox.Text
             SerialPort1.Open()
             SerialPort1.DiscardInBuffer()
             SerialPort1.DiscardOutBuffer()
@@ -411,7 +410,15 @@ Public Class Form1
         StartInfo.CreateNoWindow = True
         AddHandler newProcess.OutputDataReceived, AddressOf proc_OutputDataReceived
         newProcess.StartInfo = StartInfo
-        newProcess.Start()
+        Try
+            newProcess.Start()
+        Catch ex As Exception
+            ' The timer waits while the box is open, then counts the failure.
+            Timer3.Enabled = False
+            MsgBox("Failed To Start esptool!, Please Download Tool Again!", MsgBoxStyle.Exclamation, "Error!")
+            Timer3.Enabled = True
+            Exit Sub
+        End Try
         ' Output lines arrive on a worker thread and reach the UI through UpdateProgrammingLogs.
         newProcess.BeginOutputReadLine()
 

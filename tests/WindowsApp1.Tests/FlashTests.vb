@@ -68,7 +68,7 @@ Public Class FlashTests
     End Sub
 
     <Fact>
-    Sub Flash_WithoutAnImageOrWithABadBaud_ShowsTheErrors()
+    Sub Flash_WithoutAnImageABadBaudOrTheFlasher_ShowsTheErrors()
         WriteFirmware("HW1", SupportFiles.Concat({"app.bin"}).ToArray())
         Using form = StartProgram()
             Until(Function() Boxes.Count > 0)
@@ -79,6 +79,17 @@ Public Class FlashTests
             form.FlashFirmwareButton.PerformClick()
             Assert.Equal({"Please Select The Firmware Type You Would Like To Flash Using The Above Selection Box!", "Please Enter A Valid Programming Baud Rate!"}, Boxes)
             Assert.Equal("", form.ProgrammingLogTextbox.Text)
+            form.ProgBaudRateTextbox.Text = "460800"
+            Dim flasher = Path.Combine(Application.StartupPath, "Utilities/Flasher/esptool.exe")
+            File.Move(flasher, flasher & ".away")
+            Try
+                form.FlashFirmwareButton.PerformClick()
+            Finally
+                File.Move(flasher & ".away", flasher)
+            End Try
+            Assert.Equal("Failed To Start esptool!, Please Download Tool Again!", Boxes.Last())
+            Assert.True(Until(Function() form.FailCountLabel.Text = "1"))
+            Assert.True(form.FlashFirmwareButton.Enabled)
         End Using
     End Sub
 

@@ -43,7 +43,7 @@ Public Class SerialTests
     End Sub
 
     <Fact>
-    Sub StartLogging_OnAPortThatWontOpen_ShowsTheError()
+    Sub StartLogging_OnAPortThatWontOpenOrWithABadBaud_ShowsTheError()
         Using form = StartProgram()
             Until(Function() Boxes.Count > 0)
             Boxes.Clear()
@@ -52,6 +52,9 @@ Public Class SerialTests
             form.StartLoggingButton.PerformClick()
             Assert.Equal({"Could Not Open Serial Port!, Open Device Manager and Check!"}, Boxes)
             Assert.Equal("Could Not Open Serial Port!", form.LogStatusLabel.Text)
+            form.LogBaudRateTextbox.Text = "fast"
+            form.StartLoggingButton.PerformClick()
+            Assert.Equal(2, Boxes.Count)
         End Using
     End Sub
 

@@ -304,8 +304,9 @@ Public Class Form1
             Dim stream As Stream = response.GetResponseStream()
             Dim reader As New StreamReader(stream)
             Dim online_version = reader.ReadToEnd
+            response.Close()
 
-            If online_version > SoftwareVersionLabel.Text Then
+            If New Version(online_version.Trim()) > New Version(SoftwareVersionLabel.Text) Then
                 UpdateSoftwareLabel.Visible = True
             End If
 

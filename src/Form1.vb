@@ -154,8 +154,8 @@ Public Class Form1
 
         If Me.InvokeRequired Then
 
-            ' Invoke is synchronous, so the serial thread waits until the line is appended.
-            Me.Invoke(New UpdateUpdateSerialLogsDelegate(AddressOf UpdateSerialLogs), New Object() {theText})
+            ' BeginInvoke doesn't wait, so closing the port on the UI thread can't deadlock with it.
+            Me.BeginInvoke(New UpdateUpdateSerialLogsDelegate(AddressOf UpdateSerialLogs), New Object() {theText})
 
         Else
 

@@ -175,7 +175,7 @@ Public Class Form1
         SerialPort1.Close()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles StartLoggingButton.Click
+    Private Sub StartLoggingButton_Click(sender As Object, e As EventArgs) Handles StartLoggingButton.Click
 
         Try
 
@@ -201,7 +201,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles StopLoggingButton.Click
+    Private Sub StopLoggingButton_Click(sender As Object, e As EventArgs) Handles StopLoggingButton.Click
 
         On Error Resume Next
 
@@ -320,7 +320,7 @@ Public Class Form1
         RefreshComPortList()
 
     End Sub
-    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
+    Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
 
         On Error Resume Next
 
@@ -357,7 +357,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles LaunchSixaxisTool.Click
+    Private Sub LaunchSixaxisTool_Click(sender As Object, e As EventArgs) Handles LaunchSixaxisTool.Click
 
         Try
             Process.Start(Application.StartupPath & "\Utilities\SixaxisPairTool\SixaxisPairTool.exe", 1)
@@ -367,7 +367,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles FlashFirmwareButton.Click
+    Private Sub FlashFirmwareButton_Click(sender As Object, e As EventArgs) Handles FlashFirmwareButton.Click
 
         ' An unselected item is Nothing, which VB treats as equal to "", so an empty selection is
         ' caught here as well.
@@ -390,7 +390,7 @@ Public Class Form1
         Timer3.Enabled = True
 
         ' Logging is stopped so the COM port is free for esptool.
-        Button3_Click(Me, EventArgs.Empty)
+        StopLoggingButton_Click(Me, EventArgs.Empty)
         ProgrammingLogTextbox.Text = ""
         FlashFirmwareButton.Enabled = False
         FlashStatusLabel.Text = "Connecting..."
@@ -522,7 +522,7 @@ Public Class Form1
                     Delay(5000)
                     FlashFirmwareButton.Enabled = True
                     FlashFirmwareButton.ForeColor = Color.Green
-                    Button5_Click(Me, EventArgs.Empty)
+                    FlashFirmwareButton_Click(Me, EventArgs.Empty)
                 Else
                     FlashFirmwareButton.Enabled = If(FlashFirmwareButton.ForeColor = Color.Green, True, False)
                 End If
@@ -543,7 +543,7 @@ Public Class Form1
                     FlashStatusLabel.Text = "Restarting in 5 Seconds..."
                     ProgressBar1.Value = 0
                     Delay(5000)
-                    Button5_Click(Me, EventArgs.Empty)
+                    FlashFirmwareButton_Click(Me, EventArgs.Empty)
                 End If
             End If
 
@@ -551,7 +551,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Label21_Click(sender As Object, e As EventArgs) Handles CopyMACToClipboardLabel.Click
+    Private Sub CopyMACToClipboardLabel_Click(sender As Object, e As EventArgs) Handles CopyMACToClipboardLabel.Click
 
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetText(BTMacAddressTextbox.Text)
@@ -569,23 +569,23 @@ Public Class Form1
 
         ' With KeyPreview on, these letters act even while a textbox has focus.
         If e.KeyChar = "r" Or e.KeyChar = "R" Then
-            Button6_Click(Me, EventArgs.Empty) 'Reset
+            ResetButton_Click(Me, EventArgs.Empty) 'Reset
         ElseIf e.KeyChar = "s" Or e.KeyChar = "S" Then
             If StartLoggingButton.Enabled = True Then
-                Button1_Click(Me, EventArgs.Empty) 'Start Logging
+                StartLoggingButton_Click(Me, EventArgs.Empty) 'Start Logging
             End If
         ElseIf e.KeyChar = "x" Or e.KeyChar = "X" Then
             If StopLoggingButton.Enabled = True Then
-                Button3_Click(Me, EventArgs.Empty) 'Stop Logging
+                StopLoggingButton_Click(Me, EventArgs.Empty) 'Stop Logging
             End If
         ElseIf e.KeyChar = "w" Or e.KeyChar = "W" Then
             If FlashFirmwareButton.Enabled = True Then
-                Button5_Click(Me, EventArgs.Empty) 'Program Firmware
+                FlashFirmwareButton_Click(Me, EventArgs.Empty) 'Program Firmware
             End If
         ElseIf e.KeyChar = "n" Or e.KeyChar = "N" Then
-            Button6_Click(Me, EventArgs.Empty) 'Reset
+            ResetButton_Click(Me, EventArgs.Empty) 'Reset
             If com_ports_found = True Then
-                Button1_Click(Me, EventArgs.Empty) 'Start Logging
+                StartLoggingButton_Click(Me, EventArgs.Empty) 'Start Logging
             End If
         ElseIf e.KeyChar = "p" Or e.KeyChar = "P" Then
             Label4_Click(Me, EventArgs.Empty) 'Refresh Ports
